@@ -412,11 +412,15 @@ ErrorHandler:
         Dim Form2 As New Form2
         Form2.Show()
     End Sub
-    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
+    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click, MenuItem24.Click
         Me.Visible = False
         ' The note is hidden before Win+M is sent and stays hidden afterwards; the tray menu's
         ' show item is the way to bring it back.
         saisyouka()
+    End Sub
+    '全てのテキストを選択───────────────*****────
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        RichTextBox1.SelectAll()
     End Sub
     '全削除───────────────────*****───
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
