@@ -358,6 +358,8 @@ Friend Class Form1
             Dim indexToText As Integer = RichTextBox1.Find(text, start, RichTextBoxFinds.MatchCase)
             ' 検索文字列が見つかったら
             If indexToText >= 0 Then
+                ' 見つかった文字列を選択 (Mono の Find は選択しない)
+                RichTextBox1.Select(indexToText, text.Length)
                 ' 検索した文字列の一番最初に見つかった場所を返す
                 pos = indexToText
             End If
