@@ -3,7 +3,7 @@ Imports vbt001
 
 ' JOBS.md の仕事ごとに一つ、Form1 をプログラムと同じ形で動かすテスト
 Public Class JobTests
-    Private Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vbt001-tests")).FullName
+    Friend Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vbt001-tests")).FullName
 
     Private Shared Sub Mouse(ByVal note As Form1, ByVal handler As String, ByVal x As Integer, ByVal y As Integer)
         GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(note, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
@@ -27,6 +27,9 @@ Public Class JobTests
                    Mouse(note, "OnMouseDown", 20, 120)
                    Mouse(note, "OnMouseMove", 30, 125)
                    Assert.Equal(New Point(13, 8), note.Location)
+                   Mouse(note, "OnMouseUp", 20, 120)
+                   Mouse(note, "OnMouseMove", 40, 130)
+                   Assert.Equal(New Point(13, 8), note.Location)
                End Sub)
     End Sub
 
@@ -48,7 +51,7 @@ Public Class JobTests
                    Dim note = Ui.Note()
                    Dim file = Path.Combine(Folder, "open.txt")
                    System.IO.File.WriteAllText(file, "一行目" & vbLf & "二行目")
-                   Ui.ChooseFile(1, file)
+                   Ui.ChooseFile(note.OpenFileDialog1, 1, file)
                    note.MenuItem34.PerformClick()
                    Assert.Equal("一行目" & vbCrLf & "二行目" & vbCrLf, note.RichTextBox1.Text)
                End Sub)
@@ -61,7 +64,7 @@ Public Class JobTests
                    Dim file = Path.Combine(Folder, "save.txt")
                    System.IO.File.Delete(file)
                    note.RichTextBox1.Text = "memo"
-                   Ui.ChooseFile(1, file)
+                   Ui.ChooseFile(note.SaveFileDialog1, 1, file)
                    note.MenuItem35.PerformClick()
                    Assert.Equal("memo", System.IO.File.ReadAllText(file))
                End Sub)
@@ -192,9 +195,9 @@ Public Class JobTests
     Sub Transparency()
         Ui.Run(Sub()
                    Dim note = Ui.Note()
-                   Ui.Type("30")
+                   Ui.Type("50")
                    note.MenuItem44.PerformClick()
-                   Assert.Equal(0.3, note.Opacity, 2)
+                   Assert.Equal(0.5, note.Opacity)
                End Sub)
     End Sub
 

@@ -30,6 +30,7 @@ Module Ui
                      End Sub)
             done.Wait()
         End Using
+        If failure Is Nothing Then failure = Interlocked.Exchange(Ui.Failure, Nothing)
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -40,15 +41,37 @@ Module Ui
         Note.Show()
     End Function
 
-    ' 次に表示されるフォームに answer で答える
+    ' 答え待ちの答え (UI スレッドだけが触る)
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    Private ReadOnly Answered As New HashSet(Of Form)   ' 答えたがまだ閉じていないダイアログ
+    Private Failure As Exception
+
+    ' 次に表示されるモーダル ダイアログに answer で答える (呼んだ順に)
     Sub Answer(ByVal answer As Action(Of Form))
-        Dim before = Application.OpenForms.Cast(Of Form).ToList()
-        Later(Function()
-                  Dim opened = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
-                  If opened IsNot Nothing Then answer(opened)
-                  Return opened IsNot Nothing
-              End Function)
+        Answered.RemoveWhere(Function(f) Not f.Visible)
+        Answers.Enqueue(answer)
+        If Answers.Count = 1 Then
+            Later(Function()
+                      Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) AndAlso Loaded(f))
+                      If dialog IsNot Nothing Then
+                          Answered.Add(dialog)
+                          Answers.Dequeue()(dialog)
+                      End If
+                      Return Answers.Count = 0
+                  End Function)
+        End If
     End Sub
+
+    ' Mono のファイルダイアログはフォルダーを作業スレッドで読む: 読み終える前に閉じると、その後の BeginInvoke でプロセスが落ちる
+    Private Function Loaded(ByVal dialog As Form) As Boolean
+        Const Hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        For Each view In dialog.Controls.OfType(Of ListView)()
+            Dim vfs = view.GetType().GetField("vfs", Hidden).GetValue(view)
+            Dim worker As Thread = vfs.GetType().GetField("worker", Hidden).GetValue(vfs)
+            If worker IsNot Nothing AndAlso worker.IsAlive Then Return False
+        Next
+        Return True
+    End Function
 
     ' UI スレッドがメッセージを処理している間 (モーダル ループ中) に action を実行する
     Sub Later(ByVal action As Action)
@@ -64,7 +87,14 @@ Module Ui
                                          Dim finished = False
                                          For tries = 1 To 100
                                              Thread.Sleep(50)
-                                             context.Send(Sub() finished = done(), Nothing)
+                                             context.Send(Sub()
+                                                              Try
+                                                                  finished = done()
+                                                              Catch ex As Exception
+                                                                  Failure = ex
+                                                                  finished = True
+                                                              End Try
+                                                          End Sub, Nothing)
                                              If finished Then Exit For
                                          Next
                                      End Sub)
@@ -82,12 +112,11 @@ Module Ui
                End Sub)
     End Sub
 
-    ' ファイルダイアログで種類 (1 から) とファイル名を選んで確定
-    Sub ChooseFile(ByVal filterIndex As Integer, ByVal path As String)
+    ' ファイルダイアログで種類 (1 から) を選んでおき、ファイル名を入れて確定
+    Sub ChooseFile(ByVal dialog As FileDialog, ByVal filterIndex As Integer, ByVal path As String)
+        dialog.FilterIndex = filterIndex
         Answer(Sub(f)
-                   Dim combos = f.Controls.OfType(Of ComboBox).ToList()
-                   combos(0).SelectedIndex = filterIndex - 1
-                   combos(1).Text = path
+                   f.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    CType(f.AcceptButton, Button).PerformClick()
                End Sub)
     End Sub
