@@ -7,10 +7,10 @@ Module Ui
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
-                                For Each body In Work.GetConsumingEnumerable()
-                                    body()
-                                Next
-                            End Sub)
+            For Each body In Work.GetConsumingEnumerable()
+                body()
+            Next
+        End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
@@ -21,13 +21,13 @@ Module Ui
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim
             Work.Add(Sub()
-                         Try
-                             body()
-                         Catch ex As Exception
-                             failure = ex
-                         End Try
-                         done.Set()
-                     End Sub)
+                Try
+                    body()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                done.Set()
+            End Sub)
             done.Wait()
         End Using
         If failure Is Nothing Then failure = Interlocked.Exchange(Ui.Failure, Nothing)
@@ -52,13 +52,13 @@ Module Ui
         Answers.Enqueue(answer)
         If Answers.Count = 1 Then
             Later(Function()
-                      Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) AndAlso Loaded(f))
-                      If dialog IsNot Nothing Then
-                          Answered.Add(dialog)
-                          Answers.Dequeue()(dialog)
-                      End If
-                      Return Answers.Count = 0
-                  End Function)
+                Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) AndAlso Loaded(f))
+                If dialog IsNot Nothing Then
+                    Answered.Add(dialog)
+                    Answers.Dequeue()(dialog)
+                End If
+                Return Answers.Count = 0
+            End Function)
         End If
     End Sub
 
@@ -76,28 +76,28 @@ Module Ui
     ' UI スレッドがメッセージを処理している間 (モーダル ループ中) に action を実行する
     Sub Later(ByVal action As Action)
         Later(Function()
-                  action()
-                  Return True
-              End Function)
+            action()
+            Return True
+        End Function)
     End Sub
 
     Private Sub Later(ByVal done As Func(Of Boolean))
         Dim context = SynchronizationContext.Current
         ThreadPool.QueueUserWorkItem(Sub()
-                                         Dim finished = False
-                                         For tries = 1 To 100
-                                             Thread.Sleep(50)
-                                             context.Send(Sub()
-                                                              Try
-                                                                  finished = done()
-                                                              Catch ex As Exception
-                                                                  Failure = ex
-                                                                  finished = True
-                                                              End Try
-                                                          End Sub, Nothing)
-                                             If finished Then Exit For
-                                         Next
-                                     End Sub)
+            Dim finished = False
+            For tries = 1 To 100
+                Thread.Sleep(50)
+                context.Send(Sub()
+                    Try
+                        finished = done()
+                    Catch ex As Exception
+                        Failure = ex
+                        finished = True
+                    End Try
+                    End Sub, Nothing)
+                If finished Then Exit For
+            Next
+        End Sub)
     End Sub
 
     Sub Press(ByVal dialog As Form, ByVal button As String)
@@ -107,26 +107,26 @@ Module Ui
     ' InputBox に入力して OK
     Sub Type(ByVal text As String)
         Answer(Sub(f)
-                   f.Controls.OfType(Of TextBox).Single().Text = text
-                   Press(f, "OK")
-               End Sub)
+            f.Controls.OfType(Of TextBox).Single().Text = text
+            Press(f, "OK")
+        End Sub)
     End Sub
 
     ' ファイルダイアログで種類 (1 から) を選んでおき、ファイル名を入れて確定
     Sub ChooseFile(ByVal dialog As FileDialog, ByVal filterIndex As Integer, ByVal path As String)
         dialog.FilterIndex = filterIndex
         Answer(Sub(f)
-                   f.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                   CType(f.AcceptButton, Button).PerformClick()
-               End Sub)
+            f.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+            CType(f.AcceptButton, Button).PerformClick()
+        End Sub)
     End Sub
 
     ' 色ダイアログで色を選んで OK
     Sub ChooseColor(ByVal color As Color)
         Answer(Sub(f)
-                   f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel)).BackColor = color
-                   Press(f, "OK")
-               End Sub)
+            f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel)).BackColor = color
+            Press(f, "OK")
+        End Sub)
     End Sub
 
     ' メッセージボックスの本文
