@@ -1,6 +1,3 @@
-Imports System.IO
-Imports vbt001
-
 ' JOBS.md の仕事ごとに一つ、Form1 をプログラムと同じ形で動かすテスト
 Public Class JobTests
     Friend Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vbt001-tests")).FullName

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports vbt001
-
 ' 仕事が頼る規則と分岐のテスト
 Public Class RuleTests
     <Fact>

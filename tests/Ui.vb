@@ -1,5 +1,3 @@
-Imports System.Threading
-
 ' テスト用: 全てのテストを一つの STA スレッドで動かし、開いたダイアログに別スレッドから答える
 Module Ui
     Private ReadOnly Work As New System.Collections.Concurrent.BlockingCollection(Of Action)
@@ -94,7 +92,7 @@ Module Ui
                         Failure = ex
                         finished = True
                     End Try
-                    End Sub, Nothing)
+                End Sub, Nothing)
                 If finished Then Exit For
             Next
         End Sub)
