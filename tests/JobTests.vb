@@ -109,15 +109,10 @@ Public Class JobTests
             Dim box = note.RichTextBox1
             box.Text = "赤い文字"
             box.Select(0, 2)
-            Dim shown As Color
-            Ui.Answer(Sub(f)
-                shown = f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel)).BackColor
-                f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel)).BackColor = Color.Red
-                Ui.Press(f, "OK")
-            End Sub)
+            Dim opened = Ui.ChooseColor(Color.Red)
             Dim before = box.SelectionColor
             note.MenuItem4.PerformClick()
-            Assert.Equal(before.ToArgb(), shown.ToArgb())
+            Assert.Equal(before.ToArgb(), opened.Single().ToArgb())
             Assert.Equal(Color.Red.ToArgb(), box.SelectionColor.ToArgb())
             box.Select(3, 1)
             Assert.NotEqual(Color.Red.ToArgb(), box.SelectionColor.ToArgb())
@@ -240,13 +235,9 @@ Public Class JobTests
     Sub HomePage()
         Ui.Run(Sub()
             Dim note = Ui.Note()
-            Dim shown As String = Nothing
-            Ui.Answer(Sub(f)
-                shown = f.Text & ": " & Ui.Message(f)
-                Ui.Press(f, "OK")
-            End Sub)
+            Dim shown = Ui.Reply("OK")
             note.MenuItem17.PerformClick()
-            Assert.Equal("プロセス-functionエラー: プロセスの実行functionでエラーが発生しました。実行ファイルが定義されていない可能性があります。", shown)
+            Assert.Equal("プロセス-functionエラー: プロセスの実行functionでエラーが発生しました。実行ファイルが定義されていない可能性があります。", shown.Single())
         End Sub)
     End Sub
 

@@ -95,14 +95,10 @@ Public Class RuleTests
         Ui.Run(Sub()
             Dim note = Ui.Note()
             For Each typed In {"", "abc"}
-                Dim shown As String = Nothing
                 Ui.Type(typed)
-                Ui.Answer(Sub(f)
-                    shown = Ui.Message(f)
-                    Ui.Press(f, "OK")
-                End Sub)
+                Dim shown = Ui.Reply("OK")
                 note.MenuItem44.PerformClick()
-                Assert.Equal("入力内容が不正です。", shown)
+                Assert.EndsWith(": 入力内容が不正です。", shown.Single())
                 Assert.Equal(1.0, note.Opacity)
             Next
         End Sub)
@@ -112,13 +108,9 @@ Public Class RuleTests
     Sub ExitAsksFirstAndAClosedNoteIsReplaced()
         Ui.Run(Sub()
             Dim note = Ui.Note()
-            Dim asked As String = Nothing
-            Ui.Answer(Sub(f)
-                asked = f.Text & ": " & Ui.Message(f)
-                Ui.Press(f, "No")
-            End Sub)
+            Dim asked = Ui.Reply("No")
             note.MenuItem14.PerformClick()
-            Assert.Equal("確認: 終了します。宜しいですか？", asked)
+            Assert.Equal("確認: 終了します。宜しいですか？", asked.Single())
             Assert.False(note.IsDisposed)
             Ui.Answer(Sub(f) Ui.Press(f, "Yes"))
             note.MenuItem39.PerformClick()

@@ -119,17 +119,26 @@ Module Ui
         End Sub)
     End Sub
 
-    ' 色ダイアログで色を選んで OK
-    Sub ChooseColor(ByVal color As Color)
+    ' 色ダイアログで色を選んで OK (返すリストに、ダイアログが開いた時の色が入る)
+    Function ChooseColor(ByVal color As Color) As List(Of Color)
+        Dim opened As New List(Of Color)
         Answer(Sub(f)
-            f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel)).BackColor = color
+            Dim selected = f.Controls.OfType(Of Panel).Single(Function(p) p.GetType() Is GetType(Panel))
+            opened.Add(selected.BackColor)
+            selected.BackColor = color
             Press(f, "OK")
         End Sub)
-    End Sub
+        Return opened
+    End Function
 
-    ' メッセージボックスの本文
-    Function Message(ByVal box As Form) As String
-        Message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
+    ' メッセージボックスに button で答える (返すリストに "題: 本文" が入る)
+    Function Reply(ByVal button As String) As List(Of String)
+        Dim shown As New List(Of String)
+        Answer(Sub(f)
+            shown.Add(f.Text & ": " & f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+            Press(f, button)
+        End Sub)
+        Return shown
     End Function
 
     Sub Click(ByVal control As Control)
