@@ -70,7 +70,7 @@ Friend Class Form1
     ''' <summary>
     ''' The key events are synthetic, so the system treats them as real keystrokes.
     ''' </summary>
-    Private Declare Sub keybd_event Lib "User32.dll" Alias "keybd_event" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "User32.dll" Alias "keybd_event" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
     Private Const KEYEVENTF_KEYUP As Integer = &H2        ' KEYUP?
     Private Const VK_LWIN As Integer = &H5B               ' WIN?
 
@@ -180,12 +180,12 @@ Friend Class Form1
         RichTextBox1.Text = ""
     End Sub
     ''' <summary>
-    ''' Win down, M down, Win up sends the Win+M shortcut, which minimises every window; the M key
-    ''' gets no key-up event here.
+    ''' Win down, M down, M up, Win up sends the Win+M shortcut, which minimises every window.
     ''' </summary>
     Private Sub saisyouka()
         keybd_event(VK_LWIN, 0, 0&, 0&)
         keybd_event(&H4D, 0, 0&, 0&)
+        keybd_event(&H4D, 0, KEYEVENTF_KEYUP, 0&)
         keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0&)
     End Sub
     'ファイルを開く───────────────*****────
@@ -226,7 +226,7 @@ Friend Class Form1
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
         Dim ConPos As Object
-        PictureBox1.PointToClient(ConPos)
+        ConPos = PictureBox1.PointToClient(MousePosition)
         ContextMenu3.Show(PictureBox1, ConPos)
 
     End Sub

@@ -3,8 +3,8 @@
    writes each call (key, scan code, flags) to standard error. */
 #include <stdio.h>
 
-void keybd_event(unsigned char bVk, unsigned char bScan, long long dwFlags, long long dwExtraInfo)
+void keybd_event(unsigned char bVk, unsigned char bScan, unsigned int dwFlags, unsigned int dwExtraInfo)
 {
-    fprintf(stderr, "keybd_event key=0x%02X scan=%u flags=0x%llX\n", bVk, bScan, dwFlags);
+    fprintf(stderr, "keybd_event key=0x%02X scan=%u flags=0x%X\n", bVk, bScan, dwFlags);
     fflush(stderr);
 }
