@@ -201,9 +201,9 @@ Friend Class Form1
         Dim file As Integer
         Dim bufStr As String
         Dim str2 As String
-        ' FilterIndex is 1-based, and "2" is the rtf entry, converted to Integer under Option
-        ' Strict Off. Both the txt entry and the all-files entry load as plain text.
-        If OpenFileDialog1.FilterIndex = "2" Then
+        ' FilterIndex is 1-based, and 2 is the rtf entry. Both the txt entry and the all-files
+        ' entry load as plain text.
+        If OpenFileDialog1.FilterIndex = 2 Then
             'フィルターがrtfなら
             RichTextBox1.LoadFile(OpenFileDialog1.FileName)
         Else
@@ -243,7 +243,7 @@ Friend Class Form1
             Return
         End If
         'フィルタリッチデキスト保存指定なら
-        If SaveFileDialog1.FilterIndex = "2" Then
+        If SaveFileDialog1.FilterIndex = 2 Then
 
             ' Only the rtf entry keeps formatting; the other entries save the text alone.
             RichTextBox1.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.RichText)
@@ -481,7 +481,7 @@ ErrorHandler:
         Dim file As Integer
         Dim bufStr As String
         Dim str2 As String
-        If OpenFileDialog1.FilterIndex = "2" Then
+        If OpenFileDialog1.FilterIndex = 2 Then
             'フィルターがrtfなら
             RichTextBox1.LoadFile(OpenFileDialog1.FileName)
         Else
@@ -510,7 +510,7 @@ ErrorHandler:
             Return
         End If
         'フィルタリッチデキスト保存指定なら
-        If SaveFileDialog1.FilterIndex = "2" Then
+        If SaveFileDialog1.FilterIndex = 2 Then
 
             RichTextBox1.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.RichText)
 
