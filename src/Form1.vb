@@ -225,7 +225,7 @@ Friend Class Form1
     'ポップアップメニュー表示───────────────*****────
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
-        Dim ConPos As Object
+        Dim ConPos As Point
         ConPos = PictureBox1.PointToClient(MousePosition)
         ContextMenu3.Show(PictureBox1, ConPos)
 
