@@ -183,10 +183,10 @@ Friend Class Form1
     ''' Win down, M down, M up, Win up sends the Win+M shortcut, which minimises every window.
     ''' </summary>
     Private Sub saisyouka()
-        keybd_event(VK_LWIN, 0, 0&, 0&)
-        keybd_event(&H4D, 0, 0&, 0&)
-        keybd_event(&H4D, 0, KEYEVENTF_KEYUP, 0&)
-        keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0&)
+        keybd_event(VK_LWIN, 0, 0, 0)
+        keybd_event(Keys.M, 0, 0, 0)
+        keybd_event(Keys.M, 0, KEYEVENTF_KEYUP, 0)
+        keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0)
     End Sub
     'ファイルを開く───────────────*****────
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
