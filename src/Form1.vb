@@ -370,8 +370,6 @@ Friend Class Form1
     Private Sub StartProcess(ByVal Path As String, ByVal commands As String)
         ' Any failure starting the process shows a message box instead of throwing.
         On Error GoTo ErrorHandler
-        Dim ProcessExe As System.Diagnostics.Process = New System.Diagnostics.Process
-        ProcessExe.EnableRaisingEvents = False
         System.Diagnostics.Process.Start(Path, commands)
         Exit Sub
 ErrorHandler:
