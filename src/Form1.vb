@@ -440,15 +440,15 @@ ErrorHandler:
     '透明化設定
     Private Sub MenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem44.Click
         Dim stri As String
-        Dim str As Integer
+        Dim percentage As Integer
         On Error GoTo ErrorHandler
         ' Cancel returns an empty string and non-numeric input cannot convert, so both go to the
         ' error message.
         stri = InputBox("0～100までのパーセンテージを入力して下さい。", "透明化設定")
-        str = CType(stri, Integer)
+        percentage = CType(stri, Integer)
         ' "/" is floating-point division, so 50 gives an opacity of 0.5; integer "\" would give 0.
         ' An input of 0 makes the window fully transparent.
-        Opacity = str / 100
+        Opacity = percentage / 100
         Exit Sub
 ErrorHandler:
         MsgBox("入力内容が不正です。")
