@@ -351,7 +351,8 @@ Friend Class Form1
     ''' a negative start also returns -1. The beep sounds on every call, even when nothing is found.
     ''' </summary>
     Function FindMyText(ByVal text As String, ByVal start As Integer) As Integer
-        Beep() : Dim pos As Integer = -1
+        Beep()
+        Dim pos As Integer = -1
         '検索文字列が無かったら脱出
         If text.Length > 0 And start >= 0 Then
 
