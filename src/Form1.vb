@@ -326,14 +326,6 @@ Friend Class Form1
             ' applied.
             Exit Sub
         End If
-        Dim fontBuf As Font
-        Dim fontstyle1 As FontStyle
-        fontBuf = RichTextBox1.SelectionFont
-        If RichTextBox1.SelectionFont.Bold Then
-            fontstyle1 = FontStyle.Regular
-        Else
-            fontstyle1 = FontStyle.Bold
-        End If
         RichTextBox1.SelectionFont = FontDialog1.Font
     End Sub
 
